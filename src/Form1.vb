@@ -48,11 +48,11 @@ Public Class Form1
         OK.Text = "stop"
 
         ' create folder
-        s = lwbox.SelectedItem & "rfhs_temp"
+        s = Path.Combine(lwbox.SelectedItem, "rfhs_temp")
         My.Computer.FileSystem.CreateDirectory(s)
 
         ' create temp files
-        fileBase = s & "\byte" & Format(Now, " HHmmss") & "."
+        fileBase = Path.Combine(s, "byte" & Format(Now, " HHmmss") & ".")
         Dim r As New System.Random
         ' ReDim sets the upper bound, so the buffer holds 500001 bytes; 201 appends of it make
         ' 100500201 bytes, about 100 MB per block file.
