@@ -15,8 +15,7 @@ Public Class Form1
 
     'combobox group
     Private Sub lwbox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lwbox.SelectedIndexChanged
-        ' Items were added in Drives order, so the combobox index picks the same drive.
-        Dim di As DriveInfo = My.Computer.FileSystem.Drives.Item(lwbox.SelectedIndex)
+        Dim di As DriveInfo = New DriveInfo(lwbox.SelectedItem)
         Try
             Label4.Text = di.VolumeLabel & " " & Format(di.TotalFreeSpace / 1073741824, "###0 GB free")
 
@@ -62,7 +61,7 @@ Public Class Form1
         Do
             r.NextBytes(bytebuffer)
             'show current free space on drive:
-            di = My.Computer.FileSystem.Drives.Item(lwbox.SelectedIndex)
+            di = New DriveInfo(lwbox.SelectedItem)
             Label4.Text = di.VolumeLabel & " " & Format(di.TotalFreeSpace / 1073741824, "###0 GB free")
 
             'write block and update PB
@@ -78,15 +77,19 @@ Public Class Form1
                 Try
                     My.Computer.FileSystem.WriteAllBytes(fileBase & v, bytebuffer, True)
                 Catch ex As Exception
-                    ' on write error fill the remaining free space
-                    di = My.Computer.FileSystem.Drives.Item(lwbox.SelectedIndex)
+                    ' on write error fill the remaining free space, at most one more buffer
+                    di = New DriveInfo(lwbox.SelectedItem)
                     If di.TotalFreeSpace > 1024 Then
-                        ReDim bytebuffer(CInt(di.TotalFreeSpace - 1000))
+                        ReDim bytebuffer(CInt(Math.Min(di.TotalFreeSpace - 1000, bytebuffer.Length - 1)))
                     Else
                         GoTo no_free_space
                     End If
                     r.NextBytes(bytebuffer)
-                    My.Computer.FileSystem.WriteAllBytes(fileBase & v, bytebuffer, True)
+                    Try
+                        My.Computer.FileSystem.WriteAllBytes(fileBase & v, bytebuffer, True)
+                    Catch
+                        ' the drive takes no more, whatever the reason: end the run as when it is full
+                    End Try
                     GoTo no_free_space
                 End Try
             Next i
@@ -98,7 +101,7 @@ no_free_space:
         PB.Value = 0
         If cb_del.Checked Then My.Computer.FileSystem.DeleteDirectory(s, FileIO.DeleteDirectoryOption.DeleteAllContents)
 
-        di = My.Computer.FileSystem.Drives.Item(lwbox.SelectedIndex)
+        di = New DriveInfo(lwbox.SelectedItem)
         Label4.Text = di.VolumeLabel & " " & Format(di.TotalFreeSpace / 1073741824, "###0 GB free")
         OK.Text = "close"
         Label1.Text = "written block 0"

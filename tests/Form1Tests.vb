@@ -101,6 +101,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub StartOnADriveThatRefusesWritesEndsTheRun()
+        ' More than 2 GB free, and made read-only after an earlier run left rfhs_temp on it.
+        Directory.CreateDirectory(temp)
+        Process.Start("mount", "-o remount,ro,size=3g " & drive).WaitForExit()
+        Try
+            Pick()
+            Start(False)
+            AssertIdle()
+        Finally
+            Process.Start("mount", "-o remount,rw,size=300m " & drive).WaitForExit()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StartWithNoDrivePickedWritesNothing()
         Dim empty As Long = Free()
         Start(False)
