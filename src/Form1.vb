@@ -7,8 +7,8 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' add items to combobox GUI
-        For Each foo As IO.DriveInfo In My.Computer.FileSystem.Drives
-            lwbox.Items.Add(foo.Name)
+        For Each drive As IO.DriveInfo In My.Computer.FileSystem.Drives
+            lwbox.Items.Add(drive.Name)
             Label4.Text = ""
         Next
     End Sub
@@ -31,7 +31,7 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim bytebuffer() As Byte
-        Dim s As String
+        Dim tempFolder As String
         Dim fileBase As String
 
         Dim di As DriveInfo
@@ -47,16 +47,16 @@ Public Class Form1
         OK.Text = "stop"
 
         ' create folder
-        s = Path.Combine(lwbox.SelectedItem, "rfhs_temp")
-        My.Computer.FileSystem.CreateDirectory(s)
+        tempFolder = Path.Combine(lwbox.SelectedItem, "rfhs_temp")
+        My.Computer.FileSystem.CreateDirectory(tempFolder)
 
         ' create temp files
-        fileBase = Path.Combine(s, "byte" & Format(Now, " HHmmss") & ".")
+        fileBase = Path.Combine(tempFolder, "byte" & Format(Now, " HHmmss") & ".")
         Dim r As New System.Random
         ' ReDim sets the upper bound, so the buffer holds 500001 bytes; 201 appends of it make
         ' 100500201 bytes, about 100 MB per block file.
         ReDim bytebuffer(500000)
-        Dim v As Integer = 0
+        Dim block As Integer = 0
 
         Do
             r.NextBytes(bytebuffer)
@@ -75,7 +75,7 @@ Public Class Form1
                 ' loop is busy.
                 Application.DoEvents()
                 Try
-                    My.Computer.FileSystem.WriteAllBytes(fileBase & v, bytebuffer, True)
+                    My.Computer.FileSystem.WriteAllBytes(fileBase & block, bytebuffer, True)
                 Catch ex As Exception
                     ' on write error fill the remaining free space, at most one more buffer
                     di = New DriveInfo(lwbox.SelectedItem)
@@ -86,20 +86,20 @@ Public Class Form1
                     End If
                     r.NextBytes(bytebuffer)
                     Try
-                        My.Computer.FileSystem.WriteAllBytes(fileBase & v, bytebuffer, True)
+                        My.Computer.FileSystem.WriteAllBytes(fileBase & block, bytebuffer, True)
                     Catch
                         ' the drive takes no more, whatever the reason: end the run as when it is full
                     End Try
                     GoTo no_free_space
                 End Try
             Next i
-            v += 1
-            Label1.Text = "written block " & CStr(v)
+            block += 1
+            Label1.Text = "written block " & CStr(block)
         Loop
 
 no_free_space:
         PB.Value = 0
-        If cb_del.Checked Then My.Computer.FileSystem.DeleteDirectory(s, FileIO.DeleteDirectoryOption.DeleteAllContents)
+        If cb_del.Checked Then My.Computer.FileSystem.DeleteDirectory(tempFolder, FileIO.DeleteDirectoryOption.DeleteAllContents)
 
         di = New DriveInfo(lwbox.SelectedItem)
         Label4.Text = di.VolumeLabel & " " & Format(di.TotalFreeSpace / 1073741824, "###0 GB free")
