@@ -94,7 +94,7 @@ Public Class Form1
                 End Try
             Next i
             block += 1
-            Label1.Text = "written block " & CStr(block)
+            Label1.Text = "written block " & block
         Loop
 
 no_free_space:
